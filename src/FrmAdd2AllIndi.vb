@@ -100,7 +100,7 @@ Public Class FrmAdd2AllIndi
         cmdWinMerge.Enabled = File.Exists(sWinMergePath)
         Base.GetProjectDirs(ProjectAppDir, ProjectLngDir)
         ' Cuts the file name from ExecutablePath, leaving the folder without a trailing "\".
-        sAppDir = sAppDir.Substring(0, sAppDir.LastIndexOf("\"))
+        sAppDir = Path.GetDirectoryName(sAppDir)
         ' Uses the same test as the licence file name below. OFB.exe next to the program selects
         ' the OFB folder in Roaming, otherwise GedcomSerPro.
         sUsrDir &= IIf(File.Exists(sAppDir & "\OFB.exe"), "\OFB", "\GedcomSerPro")  ' Pfad Usr-Dir in Roaming
@@ -513,7 +513,7 @@ Public Class FrmAdd2AllIndi
         ' oFiLog is opened by ReadGedData, so this method only works when called from there.
         oFiLog.WriteLine(vbCrLf & Now() & Base.InsDat(lMb(32), "INDI Block", "", "", ""))          ' Messag + Dateiname: => log
         sData = oFiR.ReadLine()
-        iZähl = 1
+        iZähl = 0
         While Not sData Is Nothing
             sData = sData.TrimStart()
             iZähl += 1
@@ -527,7 +527,7 @@ Public Class FrmAdd2AllIndi
             If Not sData.StartsWith("//") AndAlso sData.Length <> 0 Then
                 If -1 < sData.IndexOf("¤") Then
                     WriteTss(lMb(3))
-                    MessageBox.Show(Base.InsDat(lMs(3), txtIndiBlock.Text, "", "", "") & (iZähl + 1), lMb(2),
+                    MessageBox.Show(Base.InsDat(lMs(3), txtIndiBlock.Text, "", "", "") & iZähl, lMb(2),
                                     MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     BoRet = False
                     oFiR.Close()
@@ -550,7 +550,7 @@ Public Class FrmAdd2AllIndi
         oFiR = Base.FileOpen4Read(txtGedBlock.Text, True)
         oFiLog.WriteLine(vbCrLf & Now() & Base.InsDat(lMb(32), "GED Block", "", "", ""))            ' Messag + Dateiname: => log
         sData = oFiR.ReadLine()
-        iZähl = 1
+        iZähl = 0
         While Not sData Is Nothing
             sData = sData.TrimStart()
             iZähl += 1
@@ -561,7 +561,7 @@ Public Class FrmAdd2AllIndi
             If Not sData.StartsWith("//") AndAlso sData.Length <> 0 Then
                 If -1 < sData.IndexOf("¤") Then
                     WriteTss(lMb(3))
-                    MessageBox.Show(Base.InsDat(lMs(3), txtGedBlock.Text, "", "", "") & (iZähl + 1), lMb(2),
+                    MessageBox.Show(Base.InsDat(lMs(3), txtGedBlock.Text, "", "", "") & iZähl, lMb(2),
                                     MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     BoRet = False
                     oFiR.Close()
@@ -753,7 +753,7 @@ L_End:
                     oFiLog.WriteLine(vbCrLf & iCntGedO.ToString("#,##0") & lMb(37))
                     oFiLog.WriteLine(iCntGedN.ToString("#,##0") & lMb(38))
                     oFiLog.Close()
-                    WriteTss(lMb(36).Substring(3) &
+                    WriteTss(lMb(36).Substring(2) &
                         Base.InsDat(lMs(2), iInpCn.ToString("#,##0"), iOutCn.ToString("#,##0"), "", ""))     ' Endemeldung                    
                     cmdEditLog.Focus()
                 End If
