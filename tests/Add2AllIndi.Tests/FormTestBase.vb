@@ -20,10 +20,14 @@ Public MustInherit Class FormTestBase
     End Function
 
     Protected Shared Function NewForm(sGed As String, sIndi As String, sGedBlock As String) As FrmAdd2AllIndi
+        Return NewForm("// ini¤" & sGed & "¤" & sIndi & "¤" & sGedBlock)
+    End Function
+
+    Protected Shared Function NewForm(sIniLine As String) As FrmAdd2AllIndi
         Dim oFrm As New FrmAdd2AllIndi
         Run(oFrm, "GetLngData", False)
         Run(oFrm, "InitFormData")
-        Run(oFrm, "TransIniData", "// ini¤" & sGed & "¤" & sIndi & "¤" & sGedBlock)
+        Run(oFrm, "TransIniData", sIniLine)
         Return oFrm
     End Function
 

@@ -11,11 +11,13 @@ Public Class JobTests
     End Function
 
     ''' <summary>
-    ''' A program that appends its arguments to "&lt;name&gt;.out", standing in for an editor or diff tool.
+    ''' Puts into the form's field a program that appends its arguments to "&lt;field&gt;.out", standing
+    ''' in for an editor or diff tool.
     ''' </summary>
-    Private Function Recorder(sName As String) As String
-        Dim sFile As String = WriteFile(sName, "#!/bin/sh", "echo ""$@"" >> ""$0.out""")
+    Private Function Recorder(oFrm As FrmAdd2AllIndi, sField As String) As String
+        Dim sFile As String = WriteFile(sField, "#!/bin/sh", "echo ""$@"" >> ""$0.out""")
         Process.Start("chmod", "+x " & sFile).WaitForExit()
+        SetField(oFrm, sField, sFile)
         Return sFile
     End Function
 
@@ -31,9 +33,7 @@ Public Class JobTests
     <Fact>
     Public Sub EditButtonsOpenTheirFilesInGedOrLogEditor()
         Dim oFrm As FrmAdd2AllIndi = FilledForm()
-        Dim sGedEdit As String = Recorder("gededit"), sLogEdit As String = Recorder("logedit")
-        SetField(oFrm, "sGedTxtEdit", sGedEdit)
-        SetField(oFrm, "sLogTxtEdit", sLogEdit)
+        Dim sGedEdit As String = Recorder(oFrm, "sGedTxtEdit"), sLogEdit As String = Recorder(oFrm, "sLogTxtEdit")
         For Each sButton As String In {"CmdEditGed_Click", "CmdEditTxtN_Click", "CmdEditIndiBlock_Click",
                                        "CmdEditGedBlock_Click", "CmdEditLog_Click"}
             Click(oFrm, sButton)
@@ -46,9 +46,7 @@ Public Class JobTests
     <Fact>
     Public Sub CompareNeedsBothFilesThenStartsEachToolWithOriginalAndResult()
         Dim oFrm As FrmAdd2AllIndi = FilledForm()
-        Dim sWinMerge As String = Recorder("winmerge"), sDiffMerge As String = Recorder("diffmerge")
-        SetField(oFrm, "sWinMergePath", sWinMerge)
-        SetField(oFrm, "sDiffMergePath", sDiffMerge)
+        Dim sWinMerge As String = Recorder(oFrm, "sWinMergePath"), sDiffMerge As String = Recorder(oFrm, "sDiffMergePath")
         Click(oFrm, "CmdWinMerge_Click")
         Assert.Equal(" At least 1 of the 2 ged-files missing", oFrm.tssLabel.Text)
 
@@ -91,10 +89,7 @@ Public Class JobTests
 
         Dim sLine As String = New OFB_Base.OFB_Base().Get1LineIniFile(sIni, "", False)
         Assert.StartsWith("// ini-file of Add2AllIndi, version 1.0.2¤", sLine)
-        Dim oNext As New FrmAdd2AllIndi
-        Run(oNext, "GetLngData", False)
-        Run(oNext, "InitFormData")
-        Run(oNext, "TransIniData", sLine)
+        Dim oNext As FrmAdd2AllIndi = NewForm(sLine)
         Assert.Equal(Path.Combine(sDir, "tree.ged"), oNext.txtGedDatei.Text)
         Assert.Equal(Path.Combine(sDir, "tree_aai.ged"), oNext.lblGedFileNew.Text)
         Assert.Equal(Path.Combine(sDir, "indi.txt"), oNext.txtIndiBlock.Text)
