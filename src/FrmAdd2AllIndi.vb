@@ -453,11 +453,12 @@ Public Class FrmAdd2AllIndi
     End Sub
 
     Private Sub GedFileInit()                                                       ' Neu Namen für ges Datei
-        ' Lower-cases the whole path before replacing ".ged". Example: "D:\Ahnen\Tree.GED" gives
-        ' "d:\ahnen\tree_aai.ged" and "d:\ahnen\tree_aai.log". Start is enabled here even for an
-        ' empty name.
-        sGedFiNaN = sGedFiNaO.ToLower.Replace(".ged", "_aai.ged")
-        sFiLog = sGedFiNaO.ToLower.Replace(".ged", "_aai.log")
+        ' Keeps the folder and lower-cases only the file name before replacing ".ged". Example:
+        ' "D:\Ahnen\Tree.GED" gives "D:\Ahnen\tree_aai.ged" and "D:\Ahnen\tree_aai.log". Start is
+        ' enabled here even for an empty name.
+        Dim iCut As Integer = sGedFiNaO.LastIndexOfAny({"\"c, "/"c}) + 1
+        sGedFiNaN = sGedFiNaO.Substring(0, iCut) & sGedFiNaO.Substring(iCut).ToLower.Replace(".ged", "_aai.ged")
+        sFiLog = sGedFiNaO.Substring(0, iCut) & sGedFiNaO.Substring(iCut).ToLower.Replace(".ged", "_aai.log")
         lblGedFileNew.Text = sGedFiNaN
         cmdStart.Enabled = True
     End Sub

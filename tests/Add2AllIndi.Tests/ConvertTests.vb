@@ -11,7 +11,7 @@ Public Class ConvertTests
 
     Private Function Convert(ParamArray sGedLines() As String) As FrmAdd2AllIndi
         Dim sBlocks() As String = Blocks()
-        Dim oFrm As FrmAdd2AllIndi = NewForm(WriteFile("tree.ged", sGedLines), sBlocks(0), sBlocks(1))
+        Dim oFrm As FrmAdd2AllIndi = NewForm(WriteFile("Tree.GED", sGedLines), sBlocks(0), sBlocks(1))
         Click(oFrm, "CmdStart_Click")
         Return oFrm
     End Function
@@ -23,7 +23,7 @@ Public Class ConvertTests
 
         Dim sOut() As String = File.ReadAllLines(Path.Combine(sDir, "tree_aai.ged"))
         Assert.StartsWith("1 NOTE modified by ""GSP Special - Add2AllIndi  - V 1.0.2""", sOut(3))
-        Assert.StartsWith("2 CONT from original file """ & Path.Combine(sDir, "tree.ged") & """ from: ", sOut(4))
+        Assert.StartsWith("2 CONT from original file """ & Path.Combine(sDir, "Tree.GED") & """ from: ", sOut(4))
         Assert.Equal({"0 HEAD", "1 SOUR X", "1 CHAR UTF-8",
             "0 @I1@ INDI", "1 NAME Anna /Berg/", "1 NOTE indi-note", "1 REFN 7",
             "0 @I2@ INDI", "1 NAME Karl /Berg/", "1 NOTE indi-note", "1 REFN 7",

@@ -7,7 +7,7 @@
 Public MustInherit Class FormTestBase
     Implements IDisposable
 
-    Protected ReadOnly sDir As String = Path.Combine(Path.GetTempPath(), "aai" & Guid.NewGuid().ToString("N"))
+    Protected ReadOnly sDir As String = Path.Combine(Path.GetTempPath(), "Aai" & Guid.NewGuid().ToString("N"))
 
     Protected Sub New()
         Directory.CreateDirectory(sDir)
