@@ -457,8 +457,9 @@ Public Class FrmAdd2AllIndi
         ' "D:\Ahnen\Tree.GED" gives "D:\Ahnen\tree_aai.ged" and "D:\Ahnen\tree_aai.log". Start is
         ' enabled here even for an empty name.
         Dim iCut As Integer = sGedFiNaO.LastIndexOfAny({"\"c, "/"c}) + 1
-        sGedFiNaN = sGedFiNaO.Substring(0, iCut) & sGedFiNaO.Substring(iCut).ToLower.Replace(".ged", "_aai.ged")
-        sFiLog = sGedFiNaO.Substring(0, iCut) & sGedFiNaO.Substring(iCut).ToLower.Replace(".ged", "_aai.log")
+        Dim sFolder As String = sGedFiNaO.Substring(0, iCut), sName As String = sGedFiNaO.Substring(iCut).ToLower
+        sGedFiNaN = sFolder & sName.Replace(".ged", "_aai.ged")
+        sFiLog = sFolder & sName.Replace(".ged", "_aai.log")
         lblGedFileNew.Text = sGedFiNaN
         cmdStart.Enabled = True
     End Sub
