@@ -441,15 +441,18 @@ Public Class FrmAdd2AllIndi
 
     Private Sub StartConvert()                                                      ' Analyse starten 
         WriteTss("")
-        ' The compare buttons are off during a run and come back afterwards however ReadGedData
-        ' ended.
+        ' Start and the compare buttons are off during a run, so a click while DoEvents runs cannot
+        ' start a second run. They come back afterwards however ReadGedData ended, WinMerge only
+        ' if it is installed.
+        cmdStart.Enabled = False
         cmdWinMerge.Enabled = False
         cmdDiffMerge.Enabled = False
         If IsGedThere() AndAlso IsTxtThere() Then
             ReadGedData()
-            cmdWinMerge.Enabled = True
+            cmdWinMerge.Enabled = File.Exists(sWinMergePath)
             cmdDiffMerge.Enabled = True
         End If
+        cmdStart.Enabled = True
     End Sub
 
     Private Sub GedFileInit()                                                       ' Neu Namen für ges Datei

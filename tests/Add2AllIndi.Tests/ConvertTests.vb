@@ -41,6 +41,18 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Public Sub StartIsOffWhileConvertingAndOnAfterwards()
+        Dim sBlocks() As String = Blocks()
+        Dim oFrm As FrmAdd2AllIndi = NewForm(WriteFile("Tree.GED", {"0 HEAD", "1 CHAR UTF-8"}.Concat(
+            Enumerable.Repeat("0 @I1@ INDI", 100)).Concat({"0 TRLR"}).ToArray()), sBlocks(0), sBlocks(1))
+        Dim lSeen As New List(Of Boolean)
+        AddHandler oFrm.tssLabel.TextChanged, Sub() If oFrm.tssLabel.Text.StartsWith(" Lines read") Then lSeen.Add(oFrm.cmdStart.Enabled)
+        Click(oFrm, "CmdStart_Click")
+        Assert.Equal({False}, lSeen)
+        Assert.True(oFrm.cmdStart.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub RefusesHeaderWithoutUtf8AndWritesNothing()
         Dim oFrm As FrmAdd2AllIndi = Convert("0 HEAD", "1 CHAR ANSEL", "0 @I1@ INDI", "0 TRLR")
         Assert.Equal(" Die ged-Datei muss utf-8 kodiert sein. Bitte mit dem Konverter korrigieren!", oFrm.tssLabel.Text)

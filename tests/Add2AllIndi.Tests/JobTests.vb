@@ -46,11 +46,15 @@ Public Class JobTests
     <Fact>
     Public Sub CompareNeedsBothFilesThenStartsEachToolWithOriginalAndResult()
         Dim oFrm As FrmAdd2AllIndi = FilledForm()
-        Dim sWinMerge As String = Recorder(oFrm, "sWinMergePath"), sDiffMerge As String = Recorder(oFrm, "sDiffMergePath")
         Click(oFrm, "CmdWinMerge_Click")
         Assert.Equal(" At least 1 of the 2 ged-files missing", oFrm.tssLabel.Text)
-
+        SetField(oFrm, "sWinMergePath", Path.Combine(sDir, "WinMergeU.exe"))
         Click(oFrm, "CmdStart_Click")
+        Assert.False(oFrm.cmdWinMerge.Enabled)
+
+        Dim sWinMerge As String = Recorder(oFrm, "sWinMergePath"), sDiffMerge As String = Recorder(oFrm, "sDiffMergePath")
+        Click(oFrm, "CmdStart_Click")
+        Assert.True(oFrm.cmdWinMerge.Enabled)
         Click(oFrm, "CmdWinMerge_Click")
         Click(oFrm, "CmdDiffMerge_Click")
         Dim sPair As String = Path.Combine(sDir, "tree.ged") & " " & Path.Combine(sDir, "tree_aai.ged")
