@@ -659,9 +659,9 @@ L_End:
                             Application.DoEvents()
                         End If
                         If sData.Length = 0 Then                                ' nichts zu tun
-                        ElseIf Not (sData Like "# [@_A-Z]*") Then  '     "!Fehler in Zeile-Nr. $ - %: " (fehlender Tag)
-                            ' Only the first 10 characters go into the message; "10 NOTE some
-                            ' text" shows as "10 NOTE so..".
+                        ElseIf Not (sData Like "# [@_A-Z]*" OrElse sData Like "## [@_A-Z]*") Then  '     "!Fehler in Zeile-Nr. $ - %: " (fehlender Tag)
+                            ' Only the first 10 characters go into the message; "NAME Anna
+                            ' Berg" shows as "NAME Anna ..".
                             If sData.Length > 10 Then sData = sData.Substring(0, 10) & ".."
                             WriteOutLT(Base.InsDat(lMs(1), iCntGedO.ToString("#,##0"), sData, "", ""))
                             oFiR.Close()
@@ -722,10 +722,9 @@ L_End:
                                         End If
                                         sBuf = Join(sBuff, "¤")
                                         GedAus()
-                                    ' The trailer is not written inside the loop. Whatever is
-                                    ' still buffered when the input ends is not written either.
-                                    ' For a file ending in "0 TRLR" that is just the trailer, and
-                                    ' a fresh "0 TRLR" is written after the GED block.
+                                    ' The trailer is not written inside the loop. For a file
+                                    ' ending in "0 TRLR" the buffer then holds just the trailer,
+                                    ' and a fresh "0 TRLR" is written after the GED block.
                                     Case "T"c                                   ' Trailer - keine Aktion
                                     Case Else                                      ' alle anderen Typen
                                         GedAus()
@@ -738,6 +737,17 @@ L_End:
                         End If
                         sData = oFiR.ReadLine
                     Loop
+                    ' Without a final "0 TRLR" the last record is still buffered and is written
+                    ' here, an INDI record with its block.
+                    If cRtyp <> "T"c Then
+                        GedAus()
+                        If cRtyp = "I"c Then
+                            For Each sTag As String In aIndiTag
+                                GedAus(sTag)
+                            Next
+                            iInpCn += 1
+                        End If
+                    End If
                     ' The GED block goes after the last record and directly before the trailer.
                     For iZähl = 0 To aGedTag.Count - 1
                         oFiW.WriteLine(aGedTag(iZähl))
