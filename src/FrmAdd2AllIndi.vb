@@ -81,7 +81,7 @@ Public Class FrmAdd2AllIndi
 
 #Region "Form Load"
 
-    Private Sub FrmAdd2ALLindi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAdd2AllIndi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim sLicFina As String = ""
         sDiffMergePath = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) &
           "\SourceGear\Common\DiffMerge\sgdm.exe"
