@@ -208,7 +208,7 @@ Public Class FrmAdd2AllIndi
             Exit Sub
         End Try
         ' I n i - D a t e n 
-        oStrWrite.WriteLine(lMb(18) & "1.0.2" & "¤" &
+        oStrWrite.WriteLine(lMb(18) & PgmVers & "¤" &
           sGedFiNaO & "¤" &
           txtIndiBlock.Text & "¤" &
           txtGedBlock.Text)
