@@ -808,11 +808,9 @@ L_End:
         Return BoRet
     End Function
     Private Function FindRtyp() As Char                                             ' Findet Satz-Art des Records
-        Dim cRet As Char
         sBuf = sFrst
-        cRet = If(sFrst Like "0 @*@ INDI*", "I"c,
+        Return If(sFrst Like "0 @*@ INDI*", "I"c,
                       If(sFrst.StartsWith("0 TRLR"), "T"c, "X"c))
-        Return cRet
     End Function
 #End Region
 
