@@ -155,7 +155,7 @@ Public Class FrmAdd2AllIndi
             ' Felder(3) exist even for a short ini line. Example: "hdr¤a.ged" yields "" for
             ' Felder(2) and Felder(3). Field 0 is the version header written by WriteIniFile and
             ' is ignored.
-            Dim Felder() As String = (sTxt & "¤¤¤¤¤¤¤¤¤¤¤").Split(CChar("¤"))
+            Dim Felder() As String = (sTxt & "¤¤¤¤¤¤¤¤¤¤¤").Split("¤"c)
             txtGedDatei.Text = Felder(1)
             sGedFiNaO = Felder(1)
             GedFileInit()
@@ -700,7 +700,7 @@ L_End:
                                         iInpCn += 1
                                     Case "H"c                                   ' Head
                                         ' zusätzlich: Generierungs-Daten anfügen
-                                        sBuff = sBuf.Split(CType("¤", Char))
+                                        sBuff = sBuf.Split("¤"c)
                                         iBuff = sBuff.Length
                                         ' During load the title gets "  -  " plus the licence
                                         ' text, while the program-name part has only " - " with
@@ -827,7 +827,7 @@ L_End:
     ''' Split returns at least one element, so an empty sBuf writes one empty line.
     ''' </summary>
     Private Sub GedAus()                                                            ' Buffer (sBuff) ausgeben
-        sBuff = sBuf.Split(CType("¤", Char))
+        sBuff = sBuf.Split("¤"c)
         iBuff = sBuff.Length
         If iBuff <> 0 Then
             For i As Integer = 0 To iBuff - 1

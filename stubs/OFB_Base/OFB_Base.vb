@@ -50,7 +50,7 @@ Public Class OFB_Base
     Public Sub GetBaseSetting(sIniDir As String, sAppDir As String, ByRef sGedEdit As String,
                               ByRef sLogEdit As String, ByRef sBaseDir As String, iTyp As Integer)
         Dim Felder() As String = (Get1LineIniFile(sIniDir & "\BaseSettings.ini", sAppDir & "\BaseSettings.ini", False) &
-          "¤¤¤").Split(CChar("¤"))
+          "¤¤¤").Split("¤"c)
         sGedEdit = Felder(1)
         sLogEdit = Felder(2)
         sBaseDir = Felder(3)
