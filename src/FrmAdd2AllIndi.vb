@@ -587,8 +587,8 @@ L_End:
         Dim sData As String
         Dim iZähl As Integer
         Dim i As Integer
-        Dim iInpCn As Integer = 0
-        Dim iOutCn As Integer = 0
+        Dim iCntIndiBlock As Integer = 0
+        Dim iCntGedBlock As Integer = 0
         ' The earlier result is deleted before any check, so an aborted run leaves no output from
         ' a previous run.
         If File.Exists(sGedFiNaN) Then File.Delete(sGedFiNaN)                       ' evtl. vorhandene Zieldatei löschen
@@ -692,12 +692,12 @@ L_End:
                                     Case "I"c                                   ' Indi
                                         GedAus()
                                         ' Every INDI record gets the whole block, even an empty
-                                        ' one. iInpCn counts INDI records, not lines written.
+                                        ' one. iCntIndiBlock counts INDI records, not lines written.
                                         For i = 0 To aIndiTag.Count - 1
                                             oFiW.WriteLine(aIndiTag(i))
                                             iCntGedN += 1
                                         Next
-                                        iInpCn += 1
+                                        iCntIndiBlock += 1
                                     Case "H"c                                   ' Head
                                         ' zusätzlich: Generierungs-Daten anfügen
                                         sBuff = sBuf.Split("¤"c)
@@ -745,7 +745,7 @@ L_End:
                             For Each sTag As String In aIndiTag
                                 GedAus(sTag)
                             Next
-                            iInpCn += 1
+                            iCntIndiBlock += 1
                         End If
                     End If
                     ' The GED block goes after the last record and directly before the trailer.
@@ -753,23 +753,23 @@ L_End:
                         oFiW.WriteLine(aGedTag(iZähl))
                         iCntGedN += 1
                     Next
-                    ' iOutCn ends as 1 when the GED block had lines, otherwise 0.
-                    If aGedTag.Count > 0 Then iOutCn += 1
+                    ' iCntGedBlock ends as 1 when the GED block had lines, otherwise 0.
+                    If aGedTag.Count > 0 Then iCntGedBlock += 1
                     ' The output always ends with "0 TRLR".
                     GedAus("0 TRLR")
 
                     oFiR.Close()
                     oFiW.Close()
                     oFiLog.WriteLine("")                                            ' Leerzeile nach EinleseFehler
-                    oFiLog.WriteLine(Now() & lMb(36) & Base.InsDat(lMs(2), iInpCn.ToString("#,##0"),
-                                     iOutCn.ToString("#,##0"), "", ""))
+                    oFiLog.WriteLine(Now() & lMb(36) & Base.InsDat(lMs(2), iCntIndiBlock.ToString("#,##0"),
+                                     iCntGedBlock.ToString("#,##0"), "", ""))
                     ' iCntGedO counts input lines including empty ones. iCntGedN counts every line
                     ' written, block lines included.
                     oFiLog.WriteLine(vbCrLf & iCntGedO.ToString("#,##0") & lMb(37))
                     oFiLog.WriteLine(iCntGedN.ToString("#,##0") & lMb(38))
                     oFiLog.Close()
                     WriteTss(lMb(36).Substring(2) &
-                        Base.InsDat(lMs(2), iInpCn.ToString("#,##0"), iOutCn.ToString("#,##0"), "", ""))     ' Endemeldung                    
+                        Base.InsDat(lMs(2), iCntIndiBlock.ToString("#,##0"), iCntGedBlock.ToString("#,##0"), "", ""))     ' Endemeldung                    
                     cmdEditLog.Focus()
                 End If
             End If
